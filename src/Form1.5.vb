@@ -347,7 +347,7 @@ Partial Public Class Form1
         dir = Environment.GetFolderPath(Environment.SpecialFolder.ProgramFiles) & "\Bririno Software\MediPaq 2014\MediPaq.exe"
         If Not File.Exists(dir) Then
 
-            If checkfileexist("setup.exe") = False Then
+            If checkfileexist("setup.msi") = False Then
                 miproc = "MediPaq"
                 dlinstance = True
                 Label9.Text = "Processo: Instalacion del MediPaq"
@@ -505,7 +505,7 @@ Partial Public Class Form1
 
         End Try
     End Sub
-    Private Sub presentarMiLicencia()
+    Private Sub presentarMiLicencia() Handles Button6.Click
         Try
             Dim miCrypt As New crypt
             Dim doc As System.Xml.XmlDocument = New System.Xml.XmlDocument()
@@ -515,7 +515,7 @@ Partial Public Class Form1
             For Each nodo As System.Xml.XmlNode In nodes
                 txtlic.Text = nodo("lic").InnerText
                 lblfecha.Text = nodo("fecha").InnerText
-                lbltipo.Text = nodo("tipo").InnerText
+                lbltipo.Text = nodo("tipolicencia").InnerText
                 lblrfc.Text = nodo("rfc").InnerText
                 lblsoft.Text = "MediPaq 2015"
                 lblVersion.Text = "2"

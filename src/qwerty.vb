@@ -46,7 +46,7 @@ Public Class GetUpdateHistory
     Public Const medipaquninst As String = "msiexec /uninstall {C05ED934-38D8-47EA-B4D6-730AE570355E} /passive"
 
     Public Shared Sub Main()
-        Dim ndpKey As RegistryKey = RegistryKey.OpenRemoteBaseKey(RegistryHive.LocalMachine, "").OpenSubKey("SOFTWARE\Microsoft\NET Framework Setup\NDP\")
+        Dim ndpKey As RegistryKey = Registry.LocalMachine.OpenSubKey("SOFTWARE\Microsoft\NET Framework Setup\NDP\")
         Try
             For Each versionKeyName As String In ndpKey.GetSubKeyNames()
                 If versionKeyName.StartsWith("v") Then
@@ -142,7 +142,6 @@ Public Class MiRed
 
             If reply.Status = Net.NetworkInformation.IPStatus.Success Then
                 Form1.TextBox1.ForeColor = Drawing.Color.Green
-                Form1.TextBox1.Text = "Online"
                 Form1.Label16.Text = (reply.RoundtripTime).ToString + " ms"
                 If reply.RoundtripTime.ToString > 200 Then
                     Form1.Label16.ForeColor = Drawing.Color.Red

@@ -1,13 +1,12 @@
 ''' <summary>
 ''' Hides or shows the ten step panels of the running wizard (Form1's default instance). The
 ''' designer parks every panel but pnl1 off to the right at a small size, so showing a panel puts
-''' it where pnl1 stands, at pnl1's size.
+''' it where pnl1 stands, at pnl1's size (222, 6 and 630x378 before the form scales them).
 ''' </summary>
 Module panels
 
     Private Sub mostrar(ByVal pnl As Panel)
-        pnl.Location = New Point(222, 6)
-        pnl.Size = New Size(630, 378)
+        pnl.Bounds = Form1.pnl1.Bounds
         pnl.Visible = True
     End Sub
 

@@ -141,6 +141,20 @@ Public Class RuleTests
     End Sub
 
     <Fact>
+    Public Sub SetupBesideTheWizardIsRunWithoutFetchingItAgain()
+        Dim antes As New Date(2000, 1, 1)
+        Run(Sub()
+                Nuevo()
+                File.Copy(Path.Combine(Estado, "www/soporte/medipaq/setup.msi"), Inicio("setup.msi"))
+                File.SetLastWriteTime(Inicio("setup.msi"), antes)
+                W.mistep = 8
+                Siguiente()
+            End Sub)
+        Assert.Equal(antes, File.GetLastWriteTime(Inicio("setup.msi")))
+        Assert.True(File.Exists(Programa("\Bririno Software\MediPaq 2014\MediPaq.exe")))
+    End Sub
+
+    <Fact>
     Public Sub DownloadWithNothingToHandOnOnlySavesTheFile()
         Run(Sub()
                 Nuevo()

@@ -37,11 +37,7 @@ Public Class JobTests
         Const rfc As String = "NUBE010101AB1"
         Borrar(rfc)
         Run(Sub()
-                Nuevo()
-                Siguiente()
-                W.RadioButton1.PerformClick()
-                Siguiente()
-                W.ComboBox1.SelectedItem = "Uso en la Nube"
+                PantallaBaseDeDatos("Uso en la Nube")
                 Assert.Equal("db.instalacion.example", W.TextBox1.Text)
                 W.txtbdd.Text = rfc
                 W.Button4.PerformClick()
@@ -67,11 +63,7 @@ Public Class JobTests
         Const rfc As String = "LOCA010101AB1"
         Borrar(rfc)
         Run(Sub()
-                Nuevo()
-                Siguiente()
-                W.RadioButton1.PerformClick()
-                Siguiente()
-                W.ComboBox1.SelectedItem = "Uso en mi Red local"
+                PantallaBaseDeDatos("Uso en mi Red local")
                 W.ComboBox2.SelectedItem = "Si, la base de datos se instala en esta Computadora"
                 Assert.True(File.Exists(Inicio("vcredist_x86.exe")))
                 Assert.True(File.Exists(Programa("\MySQL\MySQL Server 5.6\bin\mysql.exe")))
@@ -97,11 +89,7 @@ Public Class JobTests
         Const rfc As String = "OTRA010101AB1"
         Run(Sub()
                 BaseExistente(rfc)
-                Nuevo()
-                Siguiente()
-                W.RadioButton1.PerformClick()
-                Siguiente()
-                W.ComboBox1.SelectedItem = "Uso en mi Red local"
+                PantallaBaseDeDatos("Uso en mi Red local")
                 W.ComboBox2.SelectedItem = "No, la base de datos se encuentra en otra Computadora en mi Red local."
                 Assert.False(W.Button4.Enabled)
                 W.TextBox1.Text = "127.0.0.1"

@@ -97,11 +97,7 @@ Public Class RuleTests
     <Fact>
     Public Sub HostAndPasswordMistakesKeepTheWizardOnTheDatabaseScreen()
         Run(Sub()
-                Nuevo()
-                Siguiente()
-                W.RadioButton1.PerformClick()
-                Siguiente()
-                W.ComboBox1.SelectedItem = "Uso en mi Red local"
+                PantallaBaseDeDatos("Uso en mi Red local")
                 W.ComboBox2.SelectedItem = "No, la base de datos se encuentra en otra Computadora en mi Red local."
                 W.Button3.PerformClick()
                 Assert.Equal({"Promueven por favor la IP de la Computadora en cual nos encontraremos la base de datos!"}, Mensajes)

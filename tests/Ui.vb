@@ -85,6 +85,15 @@ Module Ui
         Application.DoEvents()
     End Sub
 
+    ''' <summary>A fresh wizard on the database screen of a first install, with the database's use chosen.</summary>
+    Public Sub PantallaBaseDeDatos(ByVal uso As String)
+        Nuevo()
+        Siguiente()
+        W.RadioButton1.PerformClick()
+        Siguiente()
+        W.ComboBox1.SelectedItem = uso
+    End Sub
+
     ''' <summary>A path under Program Files, as the code writes it.</summary>
     Public Function Programa(ByVal ruta As String) As String
         Return Environment.GetFolderPath(Environment.SpecialFolder.ProgramFiles) & ruta

@@ -44,13 +44,7 @@ Public Class JobTests
                 Assert.Contains("Su Configuracion se realizo con exito", Mensajes)
                 Siguiente()
                 Assert.Equal("pnlDP", Visibles())
-                DatosPersonales()
-                Siguiente()
-                Siguiente()
-                Assert.Equal("pnlUserMediPaq", Visibles())
-                W.txtMP_Usuario.Text = "admin"
-                W.txtMP_Contra.Text = "secreto"
-                Siguiente()
+                DatosYUsuario()
                 Assert.Equal(52, W.mistep)
             End Sub)
         Assert.Equal("admin", Consulta("select nombre from `" & rfc & "`.u_user where tipo = 'Administrador'"))
@@ -71,13 +65,7 @@ Public Class JobTests
                 W.Button4.PerformClick()
                 Assert.Contains("Su Configuracion se realizo con exito", Mensajes)
                 Siguiente()
-                DatosPersonales()
-                Siguiente()
-                Siguiente()
-                Assert.Equal("pnlUserMediPaq", Visibles())
-                W.txtMP_Usuario.Text = "admin"
-                W.txtMP_Contra.Text = "secreto"
-                Siguiente()
+                DatosYUsuario()
                 Assert.Equal(8, W.mistep)
             End Sub)
         Assert.Equal("admin", Consulta("select nombre from `" & rfc & "`.u_user"))

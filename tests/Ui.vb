@@ -121,6 +121,17 @@ Module Ui
         CType(W.pnlDP.Controls("cmbespecialidad"), ComboBox).SelectedIndex = 0
     End Sub
 
+    ''' <summary>Fills the personal data, then the program's user on its own screen, and goes on.</summary>
+    Public Sub DatosYUsuario()
+        DatosPersonales()
+        Siguiente()
+        Siguiente()
+        Assert.Equal("pnlUserMediPaq", Visibles())
+        W.txtMP_Usuario.Text = "admin"
+        W.txtMP_Contra.Text = "secreto"
+        Siguiente()
+    End Sub
+
     ''' <summary>The first value that a query gives, read from MariaDB on this machine.</summary>
     Public Function Consulta(ByVal sql As String) As String
         Using cn As New MySqlConnection("server=127.0.0.1;user id=instaluser;password=<password>;database=mysql")

@@ -34,15 +34,17 @@ Public Class dbmysqllocal
 
     Public Shared Sub mysqlcom(ByVal cadena As String, ByVal cnn As String)
         Try
-            Dim cn As New MySqlConnection(cnn)
-            Dim sql As New MySqlCommand
+            Using cn As New MySqlConnection(cnn)
+                Dim sql As New MySqlCommand
 
-            sql.Connection = cn
-            sql.CommandText = cadena
-            cn.Open()
-            sql.ExecuteNonQuery()
-            cn.Close()
+                sql.Connection = cn
+                sql.CommandText = cadena
+                cn.Open()
+                sql.ExecuteNonQuery()
+                cn.Close()
+            End Using
         Catch ex As Exception
+            Throw
         End Try
     End Sub
 
@@ -71,6 +73,7 @@ Public Class dbmysqllocal
         Try
             mysqlcom("CREATE DATABASE `" & Replace(rfc, "`", "``") & "`;", gCnnString)
         Catch ex As Exception
+            Throw
         End Try
     End Sub
 
@@ -561,7 +564,7 @@ Public Class dbmysqllocal
             Form1.ProgressBar1.Value = 36
 
         Catch ex As MySqlException
-
+            Throw
         End Try
 
     End Sub

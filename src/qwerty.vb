@@ -9,7 +9,7 @@ Public Class miFTP
                                         ByVal folderToUploadTo As String) As Boolean
         Try
             Dim ftpRequest As FtpWebRequest = DirectCast(FtpWebRequest.Create(New Uri(host & "/" & _
-            Path.GetFileName(folderToUploadTo))), FtpWebRequest)
+            folderToUploadTo)), FtpWebRequest)
             ftpRequest.Credentials = New NetworkCredential(username, password)
             ftpRequest.Method = WebRequestMethods.Ftp.UploadFile
             ftpRequest.UsePassive = True
@@ -114,7 +114,7 @@ Public Class GetUpdateHistory
     End Sub
     Public Shared Function checkfileexist(ByRef archivo As String) As Boolean
         Try
-            If Not IO.File.Exists(archivo) Then
+            If Not IO.File.Exists(IO.Path.Combine(Application.StartupPath, archivo)) Then
                 Return False
             End If
             Return True
@@ -148,6 +148,8 @@ Public Class MiRed
                     Form1.Label16.ForeColor = Drawing.Color.Red
                 ElseIf reply.RoundtripTime.ToString > 100 Then
                     Form1.Label16.ForeColor = Drawing.Color.Orange
+                Else
+                    Form1.Label16.ForeColor = Drawing.SystemColors.ControlText
                 End If
 
             Else
@@ -181,21 +183,19 @@ Public Class inst
         Try
             If tipo = 1 Then
                 Dim inst As New Process
-                inst = Process.Start("msiexec /i mysql-5.6.10.msi /passive")
+                inst = Process.Start("msiexec", "/i mysql-5.6.10.msi /passive")
                 inst.WaitForExit()
                 inst.Close()
 
-                inst = Process.Start(GetUpdateHistory.mysqlconfig)
+                Dim config() As String = Split(GetUpdateHistory.mysqlconfig, " ", 2)
+                inst = Process.Start(config(0), config(1))
                 inst.WaitForExit()
                 inst.Close()
 
-                inst = Process.Start(GetUpdateHistory.mysqlgrant)
-                inst.WaitForExit()
-                inst.Close()
-
-                inst = Process.Start(GetUpdateHistory.mysqlrights)
-                inst.WaitForExit()
-                inst.Close()
+                ' The user and its rights are SQL, run as root with the password that mysqlconfig set.
+                Dim raiz As String = "Server=localhost;Uid=root;Password=" & Mid(GetUpdateHistory.mysqlconfig, InStr(GetUpdateHistory.mysqlconfig, "RootPassword=") + 13)
+                mysqlcom(GetUpdateHistory.mysqlgrant, raiz)
+                mysqlcom(GetUpdateHistory.mysqlrights, raiz)
 
             ElseIf tipo = 2 Then
                 Dim inst As New Process
@@ -205,7 +205,7 @@ Public Class inst
 
 
         Catch ex As Exception
-
+            Throw
         End Try
 
     End Sub

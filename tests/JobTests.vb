@@ -138,7 +138,7 @@ Public Class JobTests
         Assert.Equal("127.0.0.1", cifrado.Decrypt(cliente.Element("host").Value))
         Assert.Equal("instaluser", cifrado.Decrypt(cliente.Element("usuario").Value))
         Assert.Equal("<password>", cifrado.Decrypt(cliente.Element("pwdmysql").Value))
-        Assert.Equal(File.ReadAllText(config), File.ReadAllText(Path.Combine(Estado, "ftp", rfc & ".xml")))
+        Assert.Equal(File.ReadAllText(config), File.ReadAllText(Path.Combine(Estado, "ftp", "Mivilio SA DE CV", rfc & ".xml")))
 
         File.Copy(config, Inicio("config.xml"), True)
         Run(Sub()

@@ -137,7 +137,7 @@ Public Class RuleTests
     End Sub
 
     <Fact>
-    Public Sub SetupBesideTheWizardIsRunWithoutFetchingItAgain()
+    Public Sub SetupIsLookedForBesideTheWizardNotInTheWorkingFolder()
         Dim antes As New Date(2000, 1, 1)
         Run(Sub()
                 Nuevo()
@@ -148,6 +148,17 @@ Public Class RuleTests
             End Sub)
         Assert.Equal(antes, File.GetLastWriteTime(Inicio("setup.msi")))
         Assert.True(File.Exists(Programa("\Bririno Software\MediPaq 2014\MediPaq.exe")))
+        Run(Sub()
+                Nuevo()
+                Environment.CurrentDirectory = Path.Combine(Estado, "www/soporte/medipaq")
+                Try
+                    W.mistep = 8
+                    Siguiente()
+                Finally
+                    Environment.CurrentDirectory = Application.StartupPath
+                End Try
+            End Sub)
+        Assert.True(File.Exists(Inicio("setup.msi")))
     End Sub
 
     <Fact>

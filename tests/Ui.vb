@@ -71,7 +71,7 @@ Module Ui
             For Each carpeta In {Programa("\MySQL"), Programa("\Bririno Software"), Path.Combine(Estado, "ftp"), Path.Combine(Estado, "mail")}
                 If Directory.Exists(carpeta) Then Directory.Delete(carpeta, True)
             Next
-            Directory.CreateDirectory(Path.Combine(Estado, "ftp"))
+            Directory.CreateDirectory(Path.Combine(Estado, "ftp", "Mivilio SA DE CV"))
             Directory.CreateDirectory(Path.Combine(Estado, "mail"))
             For Each f In Directory.GetFiles(Application.StartupPath).Where(Function(n) n.EndsWith(".msi") OrElse Path.GetFileName(n).StartsWith("dotNetFx") OrElse n.EndsWith("_x86.exe") OrElse n.EndsWith("_es.exe") OrElse n.EndsWith("config.xml"))
                 File.Delete(f)

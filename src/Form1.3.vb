@@ -195,8 +195,8 @@ Partial Public Class Form1
                 hd_pnl10()
                 sh_pnl8()
 
-                ' RadioButton1 and RadioButton2 run their target step at once by calling this
-                ' handler again. RadioButton3 only stores 80 and waits for the next click.
+                ' Each of the three options runs its target step at once by calling this handler
+                ' again; RadioButton3, the software-only install, starts at step 30.
                 If RadioButton1.Checked = True Then
                     mistep = 6
                     Button1_Click(sender, e)
@@ -204,7 +204,8 @@ Partial Public Class Form1
                     mistep = 60
                     Button1_Click(sender, e)
                 ElseIf RadioButton3.Checked = True Then
-                    mistep = 80
+                    mistep = 30
+                    Button1_Click(sender, e)
                 End If
 
             ElseIf mistep = 6 Then
@@ -239,13 +240,12 @@ Partial Public Class Form1
                 hd_pnl7()
                 hd_pnl10()
                 sh_pnl8()
-                ' mistep is advanced before the database work below. If createdb or an insert
-                ' throws, the next click goes on to step 8 instead of repeating this one.
-                mistep = 8
+                ' mistep is advanced only after the database work below. If createdb or
+                ' createtables throws, the next click repeats this step instead of going on to step 8.
                 Dim Host As String = System.Net.Dns.GetHostName()
-                ' The host is the first address DNS returns for this machine, not localhost. The
-                ' server must accept connections on that address for the typed user.
-                Dim IP As String = System.Net.Dns.GetHostEntry(Host).AddressList(0).ToString()
+                ' The host is the first IPv4 address DNS returns for this machine, not localhost.
+                ' The server must accept connections on that address for the typed user.
+                Dim IP As String = System.Net.Dns.GetHostEntry(Host).AddressList.First(Function(a) a.AddressFamily = Net.Sockets.AddressFamily.InterNetwork).ToString()
                 ' The connection first targets the server's own mysql database, because the
                 ' practice database named in txtbdd does not exist until createdb runs.
                 dbmysqllocal.dbdb_mivilio = "mysql"
@@ -259,6 +259,7 @@ Partial Public Class Form1
                 Dim insertsbd As New insertsDB
                 insertsbd.regconsultorio(txtnombre.Text, txtCalle.Text, txtext.Text, txtint.Text, txtcp.Text, txtColonia.Text, txtCiudad.Text, txtestd.Text, txtPais.Text, txtTelefono.Text, txtemail.Text, txtweb.Text, "", txtcedula.Text, txtRFC.Text)
                 insertsbd.regespecialidad(cmbespecialidad.Text, txtRFC.Text)
+                mistep = 8
             ElseIf mistep = 8 Then
                 PictureBox2.Image = My.Resources.instal11
                 PictureBox3.Image = My.Resources.instal11
@@ -496,11 +497,11 @@ Partial Public Class Form1
                 Dim Host As String = System.Net.Dns.GetHostName()
                 Dim IP As String = System.Net.Dns.GetHostEntry(Host).AddressList(0).ToString()
                 dbmysqllocal.dbdb_mivilio = "mysql"
-                ' This path does not use the server, user and password typed on the database
-                ' screen; it always connects with these fixed values.
-                dbmysqllocal.dbhost_mivilio = "db.instalacion.example"
-                dbmysqllocal.dbpwd_mivilio = "YOUR_DB_PASSWORD"
-                dbmysqllocal.dbuser_mivilio = "YOUR_DB_USER"
+                ' The server, user and password are those of the database screen, which Button4
+                ' tested and createNode writes into the licence file.
+                dbmysqllocal.dbhost_mivilio = TextBox1.Text
+                dbmysqllocal.dbpwd_mivilio = txtcontra.Text
+                dbmysqllocal.dbuser_mivilio = txtusuario.Text
                 dbmysqllocal.createdb(txtbdd.Text)
                 dbmysqllocal.createtables(txtbdd.Text, txtMP_Usuario.Text, txtMP_Contra.Text)
                 Dim insertsbd As New insertsDB
@@ -643,7 +644,6 @@ Partial Public Class Form1
                 PictureBox4.Image = My.Resources.instal21
                 PictureBox5.Image = My.Resources.instal3
                 Button2.Enabled = True
-                mistep = 63
                 hd_pnl1()
                 hd_pnl2()
                 hd_pnl3()
@@ -665,6 +665,7 @@ Partial Public Class Form1
                 dbmysqllocal.dbuser_mivilio = txtusuario.Text
                 dbmysqllocal.createdb(txtbdd.Text)
                 dbmysqllocal.createtables(txtbdd.Text, txtMP_Usuario.Text, txtMP_Contra.Text)
+                mistep = 63
             ElseIf mistep = 63 Then
                 ' This ends the server-only path. The process exits after this message, and the
                 ' software is then installed on the other computers.
@@ -768,9 +769,9 @@ Partial Public Class Form1
             End If
         Catch ep As Exception
             ' Any exception is shown with its stack trace and ends the click, while mistep keeps
-            ' whatever the branch stored before the failure. Steps 7 and 11 store the next step
-            ' before their database or licence calls, so a failed call is skipped on the next
-            ' click. Steps 51 and 70 store it last, so those steps are retried.
+            ' whatever the branch stored before the failure. Step 11 stores the next step before
+            ' its licence call, so a failed call is skipped on the next click. Steps 7, 51, 62
+            ' and 70 store it last, so those steps are retried.
             MsgBox(ep.Message & "  " & ep.StackTrace)
         End Try
 

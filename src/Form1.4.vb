@@ -284,8 +284,8 @@ Partial Public Class Form1
                 If Not GetUpdateHistory.checkfileexist("dotNetFx40_Full_x86_x64.exe") Then
                     GetUpdateHistory.dlinstance = True
                     ' A value outside the bar's Minimum to Maximum range throws. The outer Catch
-                    ' then silently skips every remaining step of this method, including
-                    ' re-enabling Button1.
+                    ' then shows the error, skips every remaining step of this method and
+                    ' re-enables Button1.
                     ProgressBar1.Value = 25
                     Label9.Text = "Processo: Instalacion del .NET 4"
                     ProgressBar2.Value = 1
@@ -376,7 +376,9 @@ Partial Public Class Form1
 
             Me.Show()
         Catch ex
-
+            MsgBox(ex.Message)
+            Button1.Enabled = True
+            Me.Show()
         End Try
     End Sub
     ''' <summary>
@@ -473,12 +475,12 @@ Partial Public Class Form1
                     ProgressBar2.Value = 5
                     ProgressBar1.Value = 0
                     Label9.Text = "Processo: Sus datos Personales"
-                ElseIf ComboBox1.Text = "Uso en la Nube" Then
-                    PictureBox3.Image = My.Resources.instal11
-                    mistep = 3
-                    ProgressBar2.Value = 5
-                    ProgressBar1.Value = 0
                 End If
+            ElseIf ComboBox1.Text = "Uso en la Nube" Then
+                PictureBox3.Image = My.Resources.instal11
+                mistep = 3
+                ProgressBar2.Value = 5
+                ProgressBar1.Value = 0
             End If
 
 
@@ -545,8 +547,8 @@ Partial Public Class Form1
 
                 dbmysql.dbdb_mivilio = "mivilio"
                 dbmysql.dbhost_mivilio = My.Settings.HostMivilio
-                dbmysql.dbpwd_mivilio = "instaluser"
-                dbmysql.dbuser_mivilio = "<password>"
+                dbmysql.dbpwd_mivilio = "<password>"
+                dbmysql.dbuser_mivilio = "instaluser"
 
                 txtcontra.Visible = False
                 txtusuario.Visible = False

@@ -21,7 +21,6 @@ Partial Public Class Form1
                     IP = Dns.GetHostEntry(host).AddressList(0).ToString
                 End If
                 myBDD = txtbdd.Text
-                myip = TextBox1.Text
                 myuser = txtusuario.Text
                 mypass = txtcontra.Text
                 If ComboBox1.Text = "Uso en la Nube" Then
@@ -29,7 +28,7 @@ Partial Public Class Form1
                 Else
                     If ComboBox1.Text = "Uso en mi Red local" And ComboBox2.Text = "Si, la base de datos se instala en esta Computadora" Then
                         host2 = Dns.GetHostName
-                        IP2 = Dns.GetHostEntry(host2).AddressList(0).ToString
+                        IP2 = Dns.GetHostEntry(host2).AddressList.First(Function(a) a.AddressFamily = Sockets.AddressFamily.InterNetwork).ToString
                         TextBox1.Text = IP2
                         myBDD = "mysql"
                     Else
@@ -45,9 +44,10 @@ Partial Public Class Form1
                 End If
                 If siexistemysql Then
                     host2 = Dns.GetHostName
-                    IP2 = Dns.GetHostEntry(host2).AddressList(0).ToString
+                    IP2 = Dns.GetHostEntry(host2).AddressList.First(Function(a) a.AddressFamily = Sockets.AddressFamily.InterNetwork).ToString
                     TextBox1.Text = IP2
                 End If
+                myip = TextBox1.Text
                 If TextBox1.Text = "" Then
                     MsgBox("Ingresan la IP de la Computadora de su red en cual encontramos el MySQL server instalado")
                     Exit Sub
@@ -78,7 +78,7 @@ Partial Public Class Form1
                 Dim host2 As String
                 Dim IP2 As String
                 host2 = Dns.GetHostName
-                IP2 = Dns.GetHostEntry(host2).AddressList(0).ToString
+                IP2 = Dns.GetHostEntry(host2).AddressList.First(Function(a) a.AddressFamily = Sockets.AddressFamily.InterNetwork).ToString
                 If Not db_con Is Nothing Then
                     db_con.Close()
                 End If
@@ -201,7 +201,7 @@ Partial Public Class Form1
             End If
 
         Catch ex As Exception
-
+            MsgBox(ex.Message)
         End Try
     End Sub
     Private Sub instSoloMySQL()
@@ -259,7 +259,7 @@ Partial Public Class Form1
 
 
         Catch ex As Exception
-
+            MsgBox(ex.Message)
         End Try
     End Sub
     Sub tipoInstalacion(ByRef tipo As Integer)
@@ -313,7 +313,7 @@ Partial Public Class Form1
                 Button1.Enabled = True
             End If
         Catch ex As Exception
-
+            MsgBox(ex.Message)
         End Try
     End Sub
 
@@ -368,7 +368,7 @@ Partial Public Class Form1
                 myproc.WaitForExit()
             End If
         Else
-            MsgBox("El MediPaq se encuentra instalada. Se reinstala el MediPaq ahora!", vbOKCancel, "Instalacion de MediPaq")
+            If MsgBox("El MediPaq se encuentra instalada. Se reinstala el MediPaq ahora!", vbOKCancel, "Instalacion de MediPaq") = MsgBoxResult.Cancel Then Exit Sub
             miproc = "MediPaq"
             Dim myproc As New Process
             myproc = System.Diagnostics.Process.Start(Application.StartupPath & "\setup.msi")

@@ -29,6 +29,10 @@ Public Class JobTests
                 W.RadioButton3.PerformClick()
                 Siguiente()
                 Assert.Equal("pnlECE", Visibles())
+                ' Step 5 with the software-only option goes on to its step 30.
+                W.mistep = 5
+                Siguiente()
+                Assert.Equal(31, W.mistep)
             End Sub)
     End Sub
 
@@ -67,6 +71,12 @@ Public Class JobTests
                 Siguiente()
                 DatosYUsuario()
                 Assert.Equal(8, W.mistep)
+                ' A database that can't be made is reported and the step is not passed.
+                Mensajes.Clear()
+                W.mistep = 7
+                Siguiente()
+                Assert.Equal(7, W.mistep)
+                Assert.Contains("database exists", Mensajes.Single())
             End Sub)
         Assert.Equal("admin", Consulta("select nombre from `" & rfc & "`.u_user"))
         Assert.Equal("Medico en General", Consulta("select especialidad from `" & rfc & "`.cat_especial"))

@@ -193,7 +193,7 @@ Public Class inst
                 inst.Close()
 
                 ' The user and its rights are SQL, run as root with the password that mysqlconfig set.
-                Dim raiz As String = "Server=localhost;Uid=root;Password=" & Mid(GetUpdateHistory.mysqlconfig, InStr(GetUpdateHistory.mysqlconfig, "RootPassword=") + 13)
+                Dim raiz As String = "Server=localhost;Uid=root;Password=" & Split(GetUpdateHistory.mysqlconfig, "RootPassword=")(1)
                 mysqlcom(GetUpdateHistory.mysqlgrant, raiz)
                 mysqlcom(GetUpdateHistory.mysqlrights, raiz)
 

@@ -10,7 +10,6 @@ Partial Public Class Form1
     ''' re-runs itself. Any other value does nothing.
     ''' </summary>
     Private Sub Button2_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button2.Click
-        Dim ex As Exception
 
         Try
             ' At step 0, End stops the whole process at once, so FormClosing handlers and Finally
@@ -52,7 +51,7 @@ Partial Public Class Form1
 
             End If
 
-        Catch ex
+        Catch ex As Exception
             Exit Sub
         End Try
 
@@ -62,7 +61,6 @@ Partial Public Class Form1
     ''' mistep goes back to 3 and only panel 3 is shown.
     ''' </summary>
     Private Function checkcamposDB() As Boolean
-        Dim ex As Exception
         Try
             If (txtbdd.Text.Length = 12 Or txtbdd.Text.Length = 13) Then
                 Return True
@@ -82,7 +80,7 @@ Partial Public Class Form1
                 panels.sh_pnl3()
                 Return False
             End If
-        Catch ex
+        Catch ex As Exception
             Return False
 
         End Try
@@ -94,7 +92,6 @@ Partial Public Class Form1
     ''' errors.
     ''' </summary>
     Private Function checkcamposMisDatos() As Boolean
-        Dim ex As Exception
         Dim MiReds As instalador.MiRed
         Try
             If (txtRFC.Text = "") Then
@@ -235,7 +232,7 @@ Partial Public Class Form1
 
             Return True
 
-        Catch ex
+        Catch ex As Exception
             ' Any exception counts as a failed check; no message is shown and mistep is left
             ' unchanged.
             Return False
@@ -249,7 +246,6 @@ Partial Public Class Form1
     ''' one elsewhere on the network.
     ''' </summary>
     Private Sub checkmemoria(ByVal nececidad As Long)
-        Dim ex As Exception
         Dim hd As Long
 
         Try
@@ -262,7 +258,7 @@ Partial Public Class Form1
                        "Memoria Recomendada libre es : " & nececidad & " Kb")
             End If
 
-        Catch ex
+        Catch ex As Exception
 
         End Try
     End Sub
@@ -274,13 +270,11 @@ Partial Public Class Form1
     Private Sub installPreReq()
         Dim proc1 As System.Diagnostics.Process
         Dim proc2 As System.Diagnostics.Process
-        Dim ex As Exception
 
         Try
             GetUpdateHistory.siinstalar = True
             If Not GetUpdateHistory.NetVersion4full Then
                 miproc = "dotNetFx40_Full_x86_x64"
-                proc1 = New Process()
                 If Not GetUpdateHistory.checkfileexist("dotNetFx40_Full_x86_x64.exe") Then
                     GetUpdateHistory.dlinstance = True
                     ' A value outside the bar's Minimum to Maximum range throws. The outer Catch
@@ -324,7 +318,6 @@ Partial Public Class Form1
 
             If Not GetUpdateHistory.NetVersion4client Then
                 miproc = "dotNetFx40_Client_x86_x64"
-                proc2 = New Process()
                 If Not GetUpdateHistory.checkfileexist("dotNetFx40_Client_x86_x64.exe") Then
                     GetUpdateHistory.dlinstance = True
                     Label9.Text = "Processo: Instalacion del .NET 4 Cliente"
@@ -375,7 +368,7 @@ Partial Public Class Form1
             Label9.Text = "Processo: Uso de su base de datos"
 
             Me.Show()
-        Catch ex
+        Catch ex As Exception
             MsgBox(ex.Message)
             Button1.Enabled = True
             Me.Show()
@@ -389,7 +382,6 @@ Partial Public Class Form1
     Private Sub installMySQL()
         Dim dbsetup As String
         Dim proc1, proc2 As System.Diagnostics.Process
-        Dim ex As Exception
         Try
             Label14.Visible = False
             ComboBox2.Visible = False
@@ -436,7 +428,6 @@ Partial Public Class Form1
                             mainact1.Hide()
                         Else
                             miproc = "vcredist_x86"
-                            proc2 = New Process()
                             proc2 = Process.Start(Application.StartupPath & "\vcredist_x86.exe")
                             p = System.Diagnostics.Process.GetProcessesByName(miproc)
                             Label9.Text = "Processo: Instalacion del VC x86 C++ 2010"
@@ -459,7 +450,6 @@ Partial Public Class Form1
                             mainact1.Hide()
                         Else
                             miproc = "MySQLInstaller"
-                            proc1 = New Process()
                             ' The .msi is opened through its file association, the same way the
                             ' .exe installers are started.
                             proc1 = Process.Start(Application.StartupPath & "\mysql-installer-community-5.6.10.1.msi")
@@ -484,7 +474,7 @@ Partial Public Class Form1
             End If
 
 
-        Catch ex
+        Catch ex As Exception
 
         End Try
     End Sub
@@ -494,7 +484,6 @@ Partial Public Class Form1
     ''' </summary>
     Private Sub checkDB(ByVal sender As System.Object, ByVal e As System.EventArgs)
         Dim dbsetup As String
-        Dim ex As Exception
 
         Try
             If (ComboBox2.Text = "Si, la base de datos se instala en esta Computadora") Then
@@ -509,7 +498,7 @@ Partial Public Class Form1
                     Button1_Click(sender, e)
                 End If
             End If
-        Catch ex
+        Catch ex As Exception
 
         End Try
     End Sub
@@ -521,7 +510,6 @@ Partial Public Class Form1
     ''' handler never enables it.
     ''' </summary>
     Private Sub ComboBox1_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ComboBox1.SelectedIndexChanged
-        Dim ex As Exception
         Try
             If (ComboBox1.Text = "Uso en la Nube") Then
                 dbmysql.instNube = True
@@ -570,7 +558,7 @@ Partial Public Class Form1
                 mistep = 3
                 inst.instMySQL = False
             End If
-        Catch ex
+        Catch ex As Exception
 
         End Try
     End Sub
@@ -581,7 +569,6 @@ Partial Public Class Form1
     ''' stays disabled until Button3 checks the host.
     ''' </summary>
     Private Sub ComboBox2_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ComboBox2.SelectedIndexChanged
-        Dim ex As Exception
 
         Try
 
@@ -644,13 +631,12 @@ Partial Public Class Form1
                 inst.instMySQL = False
             End If
 
-        Catch ex
+        Catch ex As Exception
 
         End Try
     End Sub
     Private Sub Button3_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button3.Click
         Dim MiReds As instalador.MiRed
-        Dim ex As Exception
         Try
             ' An empty host disables both Button4 and Next, so neither the database step nor the
             ' wizard can continue without an address.
@@ -666,7 +652,7 @@ Partial Public Class Form1
                 MiReds.Ping(TextBox1.Text)
                 Button4.Enabled = True
             End If
-        Catch ex
+        Catch ex As Exception
 
         End Try
     End Sub

@@ -12,14 +12,8 @@ Partial Public Class Form1
                 Dim myip As String
                 Dim myuser As String
                 Dim mypass As String
-                Dim host As String
-                Dim IP As String
                 Dim host2 As String
                 Dim IP2 As String
-                If TextBox1.Text = "" Then
-                    host = Dns.GetHostName
-                    IP = Dns.GetHostEntry(host).AddressList(0).ToString
-                End If
                 myBDD = txtbdd.Text
                 myuser = txtusuario.Text
                 mypass = txtcontra.Text
@@ -122,7 +116,7 @@ Partial Public Class Form1
                     mainact1.Hide()
                 Else
                     miproc = "vcredist_x86"
-                    Dim myproc As New Process
+                    Dim myproc As Process
 
                     myproc = System.Diagnostics.Process.Start(Application.StartupPath & "\vcredist_x86.exe")
                     p = Process.GetProcessesByName(miproc)
@@ -144,7 +138,7 @@ Partial Public Class Form1
                     mainact1.Hide()
                 Else
                     miproc = "MySQLInstaller"
-                    Dim myproc As New Process
+                    Dim myproc As Process
 
                     myproc = System.Diagnostics.Process.Start(Application.StartupPath & "\mysql-installer-community-5.6.10.1.msi")
                     p = Process.GetProcessesByName(miproc)
@@ -224,7 +218,7 @@ Partial Public Class Form1
                     mainact1.Hide()
                 Else
                     miproc = "vcredist_x86"
-                    Dim myproc As New Process
+                    Dim myproc As Process
 
                     myproc = System.Diagnostics.Process.Start(Application.StartupPath & "\vcredist_x86.exe")
                     p = Process.GetProcessesByName(miproc)
@@ -246,7 +240,7 @@ Partial Public Class Form1
                     mainact1.Hide()
                 Else
                     miproc = "MySQLInstaller"
-                    Dim myproc As New Process
+                    Dim myproc As Process
 
                     myproc = System.Diagnostics.Process.Start(Application.StartupPath & "\mysql-installer-community-5.6.10.1.msi")
                     p = Process.GetProcessesByName(miproc)
@@ -284,7 +278,6 @@ Partial Public Class Form1
                 panels.hd_pnl6()
                 panels.hd_pnl7()
                 panels.sh_pnl5()
-                Dim myproc As New Process
                 siinstalar = True
                 If Not File.Exists(Application.StartupPath & "\TeamviewerQS_es.exe") Then
                     dlinstance = True
@@ -295,7 +288,7 @@ Partial Public Class Form1
                            "Tel: 01 33 5550 0100" & vbCrLf & _
                            "Cel: 33 5550 0199" & vbCrLf & _
                      "Asi podemos ayudar a usted en linea", , "Llamar al Soporte")
-                    myproc = System.Diagnostics.Process.Start(Application.StartupPath & "\TeamviewerQS_es.exe")
+                    System.Diagnostics.Process.Start(Application.StartupPath & "\TeamviewerQS_es.exe")
                     mainact1.Hide()
                     mistep = 20
                 Else
@@ -304,7 +297,7 @@ Partial Public Class Form1
                                "Tel: 01 33 5550 0100" & vbCrLf & _
                                "Cel: 33 5550 0199" & vbCrLf & _
                         "Asi podemos ayudar a usted en linea", , "Llamar al Soporte")
-                    myproc = System.Diagnostics.Process.Start(Application.StartupPath & "\TeamviewerQS_es.exe")
+                    System.Diagnostics.Process.Start(Application.StartupPath & "\TeamviewerQS_es.exe")
                     Label9.Text = "Processo: Abriendo Teamviewer por dar Soporte"
                     ProgressBar1.Value = 0
                     mistep = 20
@@ -358,7 +351,7 @@ Partial Public Class Form1
                 mainact1.Hide()
             Else
                 miproc = "MediPaq"
-                Dim myproc As New Process
+                Dim myproc As Process
                 myproc = System.Diagnostics.Process.Start(Application.StartupPath & "\setup.msi")
                 p = Process.GetProcessesByName(miproc)
                 Label9.Text = "Processo: Instalacion del MediPaq"
@@ -370,7 +363,7 @@ Partial Public Class Form1
         Else
             If MsgBox("El MediPaq se encuentra instalada. Se reinstala el MediPaq ahora!", vbOKCancel, "Instalacion de MediPaq") = MsgBoxResult.Cancel Then Exit Sub
             miproc = "MediPaq"
-            Dim myproc As New Process
+            Dim myproc As Process
             myproc = System.Diagnostics.Process.Start(Application.StartupPath & "\setup.msi")
             p = Process.GetProcessesByName(miproc)
             Label9.Text = "Processo: Instalacion del MediPaq"
@@ -385,8 +378,6 @@ Partial Public Class Form1
         siinstalar = False
 
         Try
-            Dim myproc As New Process
-
             If Not File.Exists(Application.StartupPath & "\TeamviewerQS_es.exe") Then
                 dlinstance = True
                 Label9.Text = "Processo: Descargando Teamviewer por dar Soporte"
@@ -452,7 +443,7 @@ Partial Public Class Form1
     End Sub
     Private Sub Button5_Click(sender As Object, e As EventArgs) Handles Button5.Click
         Try
-            Dim myproc As New Process
+            Dim myproc As Process
             If Not File.Exists(Application.StartupPath & "\TeamviewerQS_es.exe") Then
                 dlinstance = True
                 Label9.Text = "Processo: Descargando Teamviewer por dar Soporte"
@@ -507,7 +498,6 @@ Partial Public Class Form1
     End Sub
     Private Sub presentarMiLicencia() Handles Button6.Click
         Try
-            Dim miCrypt As New crypt
             Dim doc As System.Xml.XmlDocument = New System.Xml.XmlDocument()
             doc.Load(Application.StartupPath & "\config.xml")
             Dim nodes As System.Xml.XmlNodeList
@@ -529,8 +519,6 @@ Partial Public Class Form1
             If ComboBox3.Text = "Demo" Then
                 Dim nblic As New insertsDB
                 nblic.adlicnuevo(lbltipo.Text, lblfecha.Text, lblrfc.Text)
-                Dim docPath As String
-                docPath = FileIO.SpecialDirectories.MyDocuments
                 Dim xmlDoc As New Xml.XmlTextWriter(Environment.GetFolderPath(Environment.SpecialFolder.ProgramFiles) _
                                                     & "\Bririno Software\MediPaq 2014\config.xml", System.Text.Encoding.UTF8)
                 xmlDoc.WriteStartDocument(True)

@@ -341,11 +341,10 @@ Partial Public Class Form1
                 hd_pnl9()
                 hd_pnl7()
                 sh_pnl1()
-                Dim proceso As New Process
                 ' The program path is fixed under Program Files, so it must match the folder the
                 ' install step writes to. For a 32-bit process on 64-bit Windows, this folder
                 ' resolves to Program Files (x86).
-                proceso = Process.Start(Environment.GetFolderPath(Environment.SpecialFolder.ProgramFiles) & "\Bririno Software\MediPaq 2014\medipaq.exe")
+                Process.Start(Environment.GetFolderPath(Environment.SpecialFolder.ProgramFiles) & "\Bririno Software\MediPaq 2014\medipaq.exe")
                 ' The registration mail must be sent before End. End stops the process at once, so
                 ' nothing placed after it in this branch runs and the forms are not closed
                 ' normally.
@@ -494,8 +493,6 @@ Partial Public Class Form1
                 hd_pnl9()
                 hd_pnl10()
                 sh_pnl8()
-                Dim Host As String = System.Net.Dns.GetHostName()
-                Dim IP As String = System.Net.Dns.GetHostEntry(Host).AddressList(0).ToString()
                 dbmysqllocal.dbdb_mivilio = "mysql"
                 ' The server, user and password are those of the database screen, which Button4
                 ' tested and createNode writes into the licence file.
@@ -590,8 +587,7 @@ Partial Public Class Form1
                 hd_pnl9()
                 hd_pnl7()
                 sh_pnl1()
-                Dim proceso As New Process
-                proceso = Process.Start(Environment.GetFolderPath(Environment.SpecialFolder.ProgramFiles) & "\Bririno Software\MediPaq 2014\medipaq.exe")
+                Process.Start(Environment.GetFolderPath(Environment.SpecialFolder.ProgramFiles) & "\Bririno Software\MediPaq 2014\medipaq.exe")
                 mandarmailregistro()
                 End
             ElseIf mistep = 60 Then   '-----------SoloMySQL
@@ -656,7 +652,6 @@ Partial Public Class Form1
                 sh_pnl6()
 
                 '---- intalacion de la nueva base de datos con el password y usuario local
-                Dim dbmysqllocal As New dbmysqllocal
                 dbmysqllocal.dbdb_mivilio = "mysql"
                 ' This is the server-only install. The database and tables are created on this
                 ' machine, but no practice or specialty rows are written on this path.
@@ -688,8 +683,6 @@ Partial Public Class Form1
                 hd_pnl9()
                 hd_pnl10()
                 sh_pnl8()
-                Dim Host As String = System.Net.Dns.GetHostName()
-                Dim IP As String = System.Net.Dns.GetHostEntry(Host).AddressList(0).ToString()
                 ' Unlike steps 7 and 51, the connection goes straight to the named database on the
                 ' host typed in TextBox1. Nothing is created, so the database and its tables must
                 ' already exist before these inserts.
@@ -762,8 +755,7 @@ Partial Public Class Form1
                 hd_pnl9()
                 hd_pnl7()
                 sh_pnl1()
-                Dim proceso As New Process
-                proceso = Process.Start(Environment.GetFolderPath(Environment.SpecialFolder.ProgramFiles) & "\Bririno Software\MediPaq 2014\medipaq.exe")
+                Process.Start(Environment.GetFolderPath(Environment.SpecialFolder.ProgramFiles) & "\Bririno Software\MediPaq 2014\medipaq.exe")
                 mandarmailregistro()
                 End
             End If

@@ -47,10 +47,9 @@ Public Class dbmysql
 
     Public Shared Function CrearComando(ByRef cnstr As String) As MySqlCommand
         Try
-            Dim source As String = cnstr
             Dim ocnn As New MySqlConnection
-            ocnn.ConnectionString = source
-            Dim ocmd As New MySqlCommand
+            ocnn.ConnectionString = cnstr
+            Dim ocmd As MySqlCommand
             ocmd = ocnn.CreateCommand
             ocmd.CommandType = CommandType.Text
             Return ocmd

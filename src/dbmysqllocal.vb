@@ -50,12 +50,10 @@ Public Class dbmysqllocal
 
     Public Shared Function CrearComando(ByRef cnstr As String) As MySqlCommand
         Try
-            Dim strCn As String = cnstr
             Dim DbConn As New MySqlConnection
-            Dim DbCmd As New MySqlCommand
+            Dim DbCmd As MySqlCommand
 
-            DbConn.ConnectionString = strCn
-            DbCmd = New MySqlCommand
+            DbConn.ConnectionString = cnstr
             DbCmd = DbConn.CreateCommand
             DbCmd.CommandType = CommandType.Text
 

@@ -182,7 +182,7 @@ Public Class inst
     Public Shared Sub instdif(ByRef path As String, ByRef tipo As Integer)
         Try
             If tipo = 1 Then
-                Dim inst As New Process
+                Dim inst As Process
                 inst = Process.Start("msiexec", "/i mysql-5.6.10.msi /passive")
                 inst.WaitForExit()
                 inst.Close()
@@ -198,7 +198,7 @@ Public Class inst
                 mysqlcom(GetUpdateHistory.mysqlrights, raiz)
 
             ElseIf tipo = 2 Then
-                Dim inst As New Process
+                Dim inst As Process
                 inst = Process.Start(path)
                 inst.WaitForExit()
             End If

@@ -18,10 +18,10 @@ Partial Public Class Form1
         ' Settings are checked in order, so only the first one that is True picks the logo and
         ' title. If neither of the first two is True, the designer's image and title stay.
         If My.Settings.Galteza = True Then
-            Me.PictureBox9.Image = (My.Resources.mpIxvorix)
+            Me.PictureBox9.Image = My.Resources.mpIxvorix
             Me.Text = "Instalador de MediPaq de Grupo Ixvorix"
         ElseIf My.Settings.Mivilio = True Then
-            Me.PictureBox9.Image = (My.Resources.mp1)
+            Me.PictureBox9.Image = My.Resources.mp1
             Me.Text = "Instalador de MediPaq de Bririno Software"
         ElseIf My.Settings.Quarevel = True Then
         End If

@@ -8,25 +8,25 @@ Partial Public Class Form1
             Dim cifrador As New crypt
             writer.WriteStartElement("Cliente")
             writer.WriteStartElement("rfc")
-            writer.WriteString(txtRFC.Text.ToString)
+            writer.WriteString(txtRFC.Text)
             writer.WriteEndElement()
             writer.WriteStartElement("tipolicencia")
-            writer.WriteString(lbltipo.Text.ToString)
+            writer.WriteString(lbltipo.Text)
             writer.WriteEndElement()
             writer.WriteStartElement("fecha")
-            writer.WriteString(lblfecha.Text.ToString)
+            writer.WriteString(lblfecha.Text)
             writer.WriteEndElement()
             writer.WriteStartElement("lic")
-            writer.WriteString(txtlic.Text.ToString)
+            writer.WriteString(txtlic.Text)
             writer.WriteEndElement()
             writer.WriteStartElement("email")
-            writer.WriteString(txtemail.Text.ToString)
+            writer.WriteString(txtemail.Text)
             writer.WriteEndElement()
             writer.WriteStartElement("host")
             writer.WriteString(cifrador.Encrypt(TextBox1.Text))
             writer.WriteEndElement()
             writer.WriteStartElement("bdd")
-            writer.WriteString(txtRFC.Text.ToString)
+            writer.WriteString(txtRFC.Text)
             writer.WriteEndElement()
             writer.WriteStartElement("usuario")
             writer.WriteString(cifrador.Encrypt(txtusuario.Text))
@@ -59,10 +59,10 @@ Partial Public Class Form1
     Private Sub mandarmailregistro()
         Try
             Dim mail As New System.Net.Mail.SmtpClient
-            Dim correo As New System.Net.Mail.MailMessage
+            Dim correo As System.Net.Mail.MailMessage
             mail.Credentials = New Net.NetworkCredential("registro@proveedor.example", "SMTP_PASSWORD_PLACEHOLDER")
             mail.Host = "smtp.zoho.com"
-            mail.Port = "587"
+            mail.Port = 587
             mail.EnableSsl = True
             correo = New System.Net.Mail.MailMessage
             correo.From = New System.Net.Mail.MailAddress("registro@proveedor.example")

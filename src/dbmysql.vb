@@ -21,10 +21,10 @@ Public Class dbmysql
 
     Public Shared Function gCnnString() As String
         Dim gCnn, strdb, strpwd As String
-        gCnn = ("Server =" & dbhost_mivilio & ";")
-        strdb = ("Database =" & dbdb_mivilio & ";")
-        Dim struser As String = ("Uid =" & dbuser_mivilio & ";")
-        strpwd = ("Password =" & dbpwd_mivilio & ";")
+        gCnn = "Server =" & dbhost_mivilio & ";"
+        strdb = "Database =" & dbdb_mivilio & ";"
+        Dim struser As String = "Uid =" & dbuser_mivilio & ";"
+        strpwd = "Password =" & dbpwd_mivilio & ";"
         Return gCnn & struser & strpwd & strdb
     End Function
 
@@ -116,7 +116,7 @@ Public Class dbmysql
             Form1.ProgressBar1.Value = 22
             mysqlcom("USE `" & rfc & "`; CREATE TABLE cat_medicamentos (" & " idmedicamento INT NOT NULL AUTO_INCREMENT, medicamento TEXT NULL, descripcion TEXT NULL, dosis TEXT NULL, cantidad DOUBLE NULL, PRIMARY KEY (idmedicamento)" & " ) ENGINE=InnoDB DEFAULT CHARSET=utf8;", gCnnString)
             Form1.ProgressBar1.Value = 23
-            mysqlcom("USE `" & rfc & "`; insert into u_user(nombre,pwd,tipo) values('" & MySqlHelper.EscapeString(usuario.ToString) & "','" & MySqlHelper.EscapeString(pwd.ToString) & "','Administrador') ", gCnnString)
+            mysqlcom("USE `" & rfc & "`; insert into u_user(nombre,pwd,tipo) values('" & MySqlHelper.EscapeString(usuario) & "','" & MySqlHelper.EscapeString(pwd) & "','Administrador') ", gCnnString)
             Form1.ProgressBar1.Value = 24
             mysqlcom("USE `" & rfc & "`; ALTER TABLE p_pacientes " & " CHANGE COLUMN fechanac fechanac DATE NULL DEFAULT NULL ," & " CHANGE COLUMN fechareg fechareg TIMESTAMP NULL DEFAULT NULL ;", gCnnString)
             Form1.ProgressBar1.Value = 25

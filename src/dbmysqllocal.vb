@@ -391,7 +391,7 @@ Public Class dbmysqllocal
             '   *** Portar el administrador
             Form1.ProgressBar1.Value = 23
             mysqlcom("USE " & nombredb & ";" & _
-                     "insert into u_user(nombre,pwd,tipo) values('" & MySqlHelper.EscapeString(usuario.ToString) & "','" & MySqlHelper.EscapeString(pwd.ToString) & "','Administrador') ", gCnnString)
+                     "insert into u_user(nombre,pwd,tipo) values('" & MySqlHelper.EscapeString(usuario) & "','" & MySqlHelper.EscapeString(pwd) & "','Administrador') ", gCnnString)
 
             Form1.ProgressBar1.Value = 24
             mysqlcom("USE " & nombredb & ";" & _

@@ -143,10 +143,10 @@ Public Class MiRed
             If reply.Status = Net.NetworkInformation.IPStatus.Success Then
                 Form1.TextBox1.ForeColor = Drawing.Color.Green
                 Form1.TextBox1.Text = "Online"
-                Form1.Label16.Text = (reply.RoundtripTime).ToString + " ms"
-                If reply.RoundtripTime.ToString > 200 Then
+                Form1.Label16.Text = reply.RoundtripTime.ToString + " ms"
+                If reply.RoundtripTime > 200 Then
                     Form1.Label16.ForeColor = Drawing.Color.Red
-                ElseIf reply.RoundtripTime.ToString > 100 Then
+                ElseIf reply.RoundtripTime > 100 Then
                     Form1.Label16.ForeColor = Drawing.Color.Orange
                 Else
                     Form1.Label16.ForeColor = Drawing.SystemColors.ControlText

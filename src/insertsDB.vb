@@ -9,7 +9,7 @@ Public Class insertsDB
             ' Doubling backticks keeps rfc inside the quoted database name. Each office has its
             ' own database named by its rfc, and "use" selects it before the insert in the same
             ' command.
-            mysqlcom("use `" & rfc.Replace("`", "``") & "`; insert into cat_minfo(nombre,calle,numext,numint,cp,col,cd,estd,pais,telefono,email,website, cedula,rfc) values('" & MySqlHelper.EscapeString(nombre.ToString) & "', '" & MySqlHelper.EscapeString(calle.ToString) & "', '" & MySqlHelper.EscapeString(ext.ToString) & "','" & MySqlHelper.EscapeString(int.ToString) & "', '" & MySqlHelper.EscapeString(cp.ToString) & "','" & MySqlHelper.EscapeString(col.ToString) & "', '" & MySqlHelper.EscapeString(cd.ToString) & "','" & MySqlHelper.EscapeString(estd.ToString) & "', '" & MySqlHelper.EscapeString(pais.ToString) & "','" & MySqlHelper.EscapeString(tele.ToString) & "', '" & MySqlHelper.EscapeString(mail.ToString) & "','" & MySqlHelper.EscapeString(web.ToString) & "', '" & MySqlHelper.EscapeString(cedula.ToString) & "', '" & MySqlHelper.EscapeString(rfc.ToString) & "') ", gCnnString)
+            mysqlcom("use `" & rfc.Replace("`", "``") & "`; insert into cat_minfo(nombre,calle,numext,numint,cp,col,cd,estd,pais,telefono,email,website, cedula,rfc) values('" & MySqlHelper.EscapeString(nombre) & "', '" & MySqlHelper.EscapeString(calle) & "', '" & MySqlHelper.EscapeString(ext) & "','" & MySqlHelper.EscapeString(int) & "', '" & MySqlHelper.EscapeString(cp) & "','" & MySqlHelper.EscapeString(col) & "', '" & MySqlHelper.EscapeString(cd) & "','" & MySqlHelper.EscapeString(estd) & "', '" & MySqlHelper.EscapeString(pais) & "','" & MySqlHelper.EscapeString(tele) & "', '" & MySqlHelper.EscapeString(mail) & "','" & MySqlHelper.EscapeString(web) & "', '" & MySqlHelper.EscapeString(cedula) & "', '" & MySqlHelper.EscapeString(rfc) & "') ", gCnnString)
             Return True
         Catch ex As Exception
             ' Any exception, including a connection failure, yields False and the message is
@@ -20,7 +20,7 @@ Public Class insertsDB
     End Function
     Public Function regespecialidad(ByRef especialidad As String, ByRef rfc As String) As Boolean
         Try
-            mysqlcom("use `" & rfc.Replace("`", "``") & "`;insert into cat_especial(rfc,especialidad) values('" & MySqlHelper.EscapeString(rfc.ToString) & "', '" & MySqlHelper.EscapeString(especialidad.ToString) & "') ", gCnnString)
+            mysqlcom("use `" & rfc.Replace("`", "``") & "`;insert into cat_especial(rfc,especialidad) values('" & MySqlHelper.EscapeString(rfc) & "', '" & MySqlHelper.EscapeString(especialidad) & "') ", gCnnString)
             Return True
         Catch ex As Exception
             Return False
@@ -31,7 +31,7 @@ Public Class insertsDB
         Try
             ' The yyyy-MM-dd format matches MySQL's date literal. Errors are swallowed, so callers
             ' cannot tell whether the licence row was stored.
-            mysqlcom("use `" & rfc.Replace("`", "``") & "`;insert into u_lic(fecha,tipouso,rfc) values('" & Convert.ToDateTime(fecha).ToString("yyyy-MM-dd") & "','" & MySqlHelper.EscapeString(tipo.ToString) & "','" & MySqlHelper.EscapeString(rfc.ToString) & "')", gCnnString)
+            mysqlcom("use `" & rfc.Replace("`", "``") & "`;insert into u_lic(fecha,tipouso,rfc) values('" & fecha.ToString("yyyy-MM-dd") & "','" & MySqlHelper.EscapeString(tipo) & "','" & MySqlHelper.EscapeString(rfc) & "')", gCnnString)
         Catch ex As Exception
         End Try
     End Sub

@@ -1,4 +1,4 @@
-''' <summary>The rules, branches and error paths that the jobs rest on.</summary>
+''' <summary>The rules, branches and error paths that the wizard's steps rest on.</summary>
 Public Class RuleTests
 
     <Fact>
@@ -21,7 +21,7 @@ Public Class RuleTests
     End Sub
 
     <Fact>
-    Public Sub Job06_PersonalDataChecksStopAtTheFirstFailureInOrder()
+    Public Sub PersonalDataChecksStopAtTheFirstFailureInOrder()
         Dim pasos As New List(Of KeyValuePair(Of Action, String)) From {
             New KeyValuePair(Of Action, String)(Sub() W.txtRFC.Text = "", "Usted no se ingresaron su RFC. Su RFC es nececario como nombre de su base de datos"),
             New KeyValuePair(Of Action, String)(Sub() W.txtRFC.Text = "ABCD010101A", "Su RFC debe de contar con 12 o 13 digitos!"),

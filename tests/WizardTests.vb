@@ -1,8 +1,8 @@
-''' <summary>One test for each job of the wizard, through the default Form1 instance.</summary>
-Public Class JobTests
+''' <summary>One test for each thing the wizard does, through the default Form1 instance.</summary>
+Public Class WizardTests
 
     <Fact>
-    Public Sub Job01_StartShowsBrandingAndFirstScreenOnly()
+    Public Sub StartShowsBrandingAndFirstScreenOnly()
         Run(Sub()
                 Nuevo()
                 Assert.Equal("Instalador de MediPaq de Bririno Software", W.Text)
@@ -15,7 +15,7 @@ Public Class JobTests
     End Sub
 
     <Fact>
-    Public Sub Job02_NextAndBackShowOneStepPanelEach()
+    Public Sub NextAndBackShowOneStepPanelEach()
         Run(Sub()
                 Nuevo()
                 Siguiente()
@@ -37,7 +37,7 @@ Public Class JobTests
     End Sub
 
     <Fact>
-    Public Sub Job03_CloudDatabaseIsCreatedOnTheCloudHost()
+    Public Sub CloudDatabaseIsCreatedOnTheCloudHost()
         Const rfc As String = "NUBE010101AB1"
         Borrar(rfc)
         Run(Sub()
@@ -57,7 +57,7 @@ Public Class JobTests
     End Sub
 
     <Fact>
-    Public Sub Job04_LocalDatabaseInstallsMySqlAndCreatesTheDatabaseHere()
+    Public Sub LocalDatabaseInstallsMySqlAndCreatesTheDatabaseHere()
         Const rfc As String = "LOCA010101AB1"
         Borrar(rfc)
         Run(Sub()
@@ -83,7 +83,7 @@ Public Class JobTests
     End Sub
 
     <Fact>
-    Public Sub Job05_OtherComputerGetsTheOfficeRows()
+    Public Sub OtherComputerGetsTheOfficeRows()
         Const rfc As String = "OTRA010101AB1"
         Run(Sub()
                 BaseExistente(rfc)
@@ -107,7 +107,7 @@ Public Class JobTests
     End Sub
 
     <Fact>
-    Public Sub Job07_ProgramSetupIsFetchedAndRun()
+    Public Sub ProgramSetupIsFetchedAndRun()
         Run(Sub()
                 Nuevo()
                 W.mistep = 8
@@ -119,7 +119,7 @@ Public Class JobTests
     End Sub
 
     <Fact>
-    Public Sub Job08_DemoLicenceIsStoredWrittenAndUploaded()
+    Public Sub DemoLicenceIsStoredWrittenAndUploaded()
         Const rfc As String = "LICE010101AB1"
         Dim cifrado As New instalador.crypt
         Dim config As String = Programa("\Bririno Software\MediPaq 2014\config.xml")
@@ -163,7 +163,7 @@ Public Class JobTests
     End Sub
 
     <Fact>
-    Public Sub Job09_FinishStartsTheProgramAndSendsTheRegistrationMail()
+    Public Sub FinishStartsTheProgramAndSendsTheRegistrationMail()
         Run(Sub()
                 Nuevo()
                 instalador.GetUpdateHistory.dl("setup.msi")
@@ -182,7 +182,7 @@ Public Class JobTests
     End Sub
 
     <Fact>
-    Public Sub Job10_ServerOnlyInstallsMySqlThenCreatesTheDatabaseOnLocalhost()
+    Public Sub ServerOnlyInstallsMySqlThenCreatesTheDatabaseOnLocalhost()
         Const rfc As String = "SERV010101AB1"
         Borrar(rfc)
         Run(Sub()
@@ -212,7 +212,7 @@ Public Class JobTests
     End Sub
 
     <Fact>
-    Public Sub Job11_SoftwareOnlyInstallsAndAsksForTheLicence()
+    Public Sub SoftwareOnlyInstallsAndAsksForTheLicence()
         Run(Sub()
                 Nuevo()
                 Siguiente()
@@ -231,7 +231,7 @@ Public Class JobTests
     End Sub
 
     <Fact>
-    Public Sub Job12_RemoteSupportFetchesTheToolAndReturnsToTheStart()
+    Public Sub RemoteSupportFetchesTheToolAndReturnsToTheStart()
         Run(Sub()
                 Nuevo()
                 Siguiente()
@@ -248,7 +248,7 @@ Public Class JobTests
     End Sub
 
     <Fact>
-    Public Sub Job13_DownloadDialogFetchesTheFileAndHandsItOn()
+    Public Sub DownloadDialogFetchesTheFileAndHandsItOn()
         Run(Sub()
                 Nuevo()
                 instalador.GetUpdateHistory.siinstalar = False

@@ -536,7 +536,7 @@ Partial Public Class Form1
                 xmlDoc.Close()
                 Dim micopiaftp As New miFTP
                 micopiaftp.UploadFileToFtp(Environment.GetFolderPath(Environment.SpecialFolder.ProgramFiles) _
-                                                    & "\Bririno Software\MediPaq 2014\config.xml", "ftp://licencias.example", "<FTP_USER>", "<FTP_PASSWORD>", "Mivilio SA DE CV/" & txtRFC.Text & ".xml")
+                                                    & "\Bririno Software\MediPaq 2014\config.xml", Ftp.ftpservermisoft, Ftp.ftpusermisoft, Ftp.ftppassmisoft, "Mivilio SA DE CV/" & txtRFC.Text & ".xml")
             Else
                 File.Copy(rutaLicenciaLocal(txtRFC.Text), Environment.GetFolderPath(Environment.SpecialFolder.ProgramFiles) _
                           & "\Bririno Software\MediPaq 2014\config.xml")
